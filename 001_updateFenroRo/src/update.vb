@@ -74,7 +74,7 @@ Public Class update
     End Sub
 
     Private Sub update_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
-        Shell(Application.StartupPath + "\FenroRo.exe", AppWinStyle.NormalNoFocus)
+        Shell(Application.StartupPath + "/FenroRo.exe", AppWinStyle.NormalNoFocus)
     End Sub
 
     Private Sub update_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

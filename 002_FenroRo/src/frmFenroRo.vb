@@ -36,7 +36,7 @@ Public Class frmFenroRo
             Dim rtn As Integer
             rtn = MessageBox.Show("FenroRo 최신 버전(ver. " & latestVer & ")을 설치하시겠습니까?", "FenroRo", MessageBoxButtons.YesNo)
             If rtn = DialogResult.No Then
-                Exit Sub
+                ' No goes on with the start: the settings are loaded and the schedule runs.
             ElseIf rtn = DialogResult.Yes Then
                 ' The runas verb asks Windows to elevate the updater. When os's text starts with
                 ' the shown prefix, Shell starts it without that verb.
@@ -1123,7 +1123,7 @@ Public Class frmFenroRo
         ' obj is late-bound, so ShowIcon and Icon are resolved when the call runs.
         If Mid(os.ToString(), 1, 22) <> "Microsoft Windows NT 5" Then
             obj.ShowIcon = True
-            obj.Icon = My.Resources.JD
+            obj.Icon = My.Resources.TELVOVIO
         End If
     End Sub
 

@@ -1,0 +1,54 @@
+Imports System.IO
+Imports System.Xml.Linq
+Imports Mono.Data.Sqlite
+
+''' <summary>Folders and settings files for the tests, made as a user would leave them.</summary>
+Friend Module Setup
+    ''' <summary>A new empty folder under the system's temp folder.</summary>
+    Public Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "fenroro-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>A source folder holding files of the given sizes in bytes, the last one in a subfolder.</summary>
+    Public Function NewSource(ParamArray sizes() As Integer) As String
+        Dim folder As String = NewFolder()
+        Directory.CreateDirectory(Path.Combine(folder, "sub"))
+        For i As Integer = 0 To sizes.Length - 1
+            Dim name As String = If(i = sizes.Length - 1 AndAlso i > 0, Path.Combine("sub", "f" & i & ".dat"), "f" & i & ".dat")
+            File.WriteAllBytes(Path.Combine(folder, name), New Byte(sizes(i) - 1) {})
+        Next
+        Return folder
+    End Function
+
+    ''' <summary>Writes Backup.conf.xml in the program's folder, indented as mkConfig writes it.</summary>
+    Public Sub WriteConf(ByVal sources As String(), ByVal target As String, ByVal radio As Integer, Optional ByVal z7 As String = "")
+        Dim info As New XElement("BackupInfo", New XElement("Source", sources.Select(Function(s) New XElement("src", s))),
+            New XElement("Target", target), New XElement("Interval", "30"), New XElement("SetTime1", "17:00"), New XElement("SetTime2", "17:00"), New XElement("SetTime3", "17:00"),
+            Enumerable.Range(1, 7).Select(Function(d) New XElement("Day" & d, (d = 2).ToString())),
+            New XElement("Terms", "7"), New XElement("Z7", z7), New XElement("WinStart", "False"), New XElement("RadioCheck", radio))
+        Call New XDocument(New XElement("Config", info)).Save(Ui.Conf)
+    End Sub
+
+    ''' <summary>The update server's database in the program's folder, made from the shipped schema, with FenroRoInfo rows.</summary>
+    Public Sub MakeServer(ByVal folder As String, ParamArray infoRows() As String)
+        Dim schema As String = File.ReadAllText(Path.Combine(Ui.Dir, "..", "..", "sql", "backupinfo.sql"))
+        Dim inserts As String = String.Join("", infoRows.Select(Function(r) "INSERT INTO FenroRoInfo(latestVersion, updateMsg, fileLink, flag, addDt) VALUES" & r & ";"))
+        Query(Path.Combine(folder, "backupinfo.db"), schema & inserts)
+    End Sub
+
+    ''' <summary>Runs SQL on a SQLite file and gives the first field of each row.</summary>
+    Public Function Query(ByVal db As String, ByVal sql As String) As List(Of String)
+        Dim rows As New List(Of String)
+        Using connection As New SqliteConnection("Data Source=" & db)
+            connection.Open()
+            Using reader As SqliteDataReader = New SqliteCommand(sql, connection).ExecuteReader()
+                While reader.Read()
+                    rows.Add(reader(0).ToString())
+                End While
+            End Using
+        End Using
+        Return rows
+    End Function
+End Module
