@@ -11,13 +11,15 @@ Friend Module Setup
         Return folder
     End Function
 
-    ''' <summary>A source folder holding files of the given sizes in bytes, the last one in a subfolder.</summary>
-    Public Function NewSource(ParamArray sizes() As Integer) As String
+    ''' <summary>A source folder holding files of the given sizes in bytes (sparse, so large ones cost no disk), the last one in a subfolder.</summary>
+    Public Function NewSource(ParamArray sizes() As Long) As String
         Dim folder As String = NewFolder()
         Directory.CreateDirectory(Path.Combine(folder, "sub"))
         For i As Integer = 0 To sizes.Length - 1
             Dim name As String = If(i = sizes.Length - 1 AndAlso i > 0, Path.Combine("sub", "f" & i & ".dat"), "f" & i & ".dat")
-            File.WriteAllBytes(Path.Combine(folder, name), New Byte(sizes(i) - 1) {})
+            Using data As New FileStream(Path.Combine(folder, name), FileMode.Create)
+                data.SetLength(sizes(i))
+            End Using
         Next
         Return folder
     End Function

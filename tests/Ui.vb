@@ -63,9 +63,9 @@ Friend Class Ui
         Loop While Now < deadline
     End Sub
 
-    ''' <summary>A click on a check box or label, which have no PerformClick.</summary>
-    Public Sub Click(ByVal control As Control)
-        control.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    ''' <summary>A click (or with "OnDoubleClick", a double-click) on a control or tray icon that has no PerformClick.</summary>
+    Public Sub Click(ByVal target As Object, Optional ByVal raise As String = "OnClick")
+        target.GetType().GetMethod(raise, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
         Pump(100)
     End Sub
 
@@ -89,10 +89,13 @@ Friend Class Ui
                     dialog.DialogResult = DialogResult.OK
                 End If
             ElseIf dialog.GetType().Name = "DialogForm" Then
+                ' A common dialog shows its one form again each time: answer it again once it hides.
                 answered.Add(dialog)
+                AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then answered.Remove(dialog)
                 Dim owner As Object = Field(dialog, "owner")
                 If TypeOf owner Is FolderBrowserDialog Then
                     CType(owner, FolderBrowserDialog).SelectedPath = Folder
+                    dialog.DialogResult = DialogResult.None ' Mono keeps the last answer on a dialog shown again
                     dialog.DialogResult = If(Folder Is Nothing, DialogResult.Cancel, DialogResult.OK)
                 Else
                     CType(Field(owner, "fileNameComboBox"), ComboBox).Text = File

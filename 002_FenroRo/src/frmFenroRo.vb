@@ -588,10 +588,11 @@ Public Class frmFenroRo
                 Try
                     Dim str7Zip As String
                     ' Builds 7-Zip's path arguments from srcStr, where every source ends in "|".
-                    ' For srcStr C:\A|D:\B| the replace gives C:\A\" "D:\B\" ", the outer quotes
+                    ' For srcStr C:\A|D:\B| the replace gives C:\A" "D:\B" ", the outer quotes
                     ' wrap that, and the next line removes the trailing space and empty quote
-                    ' pair, leaving "C:\A\" "D:\B\".
-                    str7Zip = """" & srcStr.Replace("|", "\"" """) & """"
+                    ' pair, leaving "C:\A" "D:\B". A backslash before a closing quote would
+                    ' escape the quote where the arguments are split by shell rules, as under Mono.
+                    str7Zip = """" & srcStr.Replace("|", """ """) & """"
                     str7Zip = str7Zip.Replace(" """"", "")
                     Dim vPsi As New ProcessStartInfo(txt7Z.Text)
                     ' The archive is named after curDt in the target folder. WaitForExit keeps the
@@ -715,7 +716,7 @@ Public Class frmFenroRo
                             If chkZip.Checked Then      '7z 으로 압축 기능 사용 함
                                 Try
                                     Dim str7Zip As String
-                                    str7Zip = """" & srcStr.Replace("|", "\"" """) & """"
+                                    str7Zip = """" & srcStr.Replace("|", """ """) & """"
                                     str7Zip = str7Zip.Replace(" """"", "")
                                     Dim psi As New ProcessStartInfo(txt7Z.Text)
                                     psi.Arguments = " a -tzip """ & txtTarget.Text & "/" & curDt & ".7z"" " & str7Zip
@@ -778,7 +779,7 @@ Public Class frmFenroRo
                             If chkZip.Checked Then      '7z 으로 압축 기능 사용 함
                                 Try
                                     Dim str7Zip As String
-                                    str7Zip = """" & srcStr.Replace("|", "\"" """) & """"
+                                    str7Zip = """" & srcStr.Replace("|", """ """) & """"
                                     str7Zip = str7Zip.Replace(" """"", "")
                                     Dim psi As New ProcessStartInfo(txt7Z.Text)
                                     psi.Arguments = " a -tzip """ & txtTarget.Text & "/" & curDt & ".7z"" " & str7Zip
@@ -846,7 +847,7 @@ Public Class frmFenroRo
                             If chkZip.Checked Then      '7z 으로 압축 기능 사용 함
                                 Try
                                     Dim str7Zip As String
-                                    str7Zip = """" & srcStr.Replace("|", "\"" """) & """"
+                                    str7Zip = """" & srcStr.Replace("|", """ """) & """"
                                     str7Zip = str7Zip.Replace(" """"", "")
                                     Dim psi As New ProcessStartInfo(txt7Z.Text)
                                     psi.Arguments = " a -tzip """ & txtTarget.Text & "/" & curDt & ".7z"" " & str7Zip
