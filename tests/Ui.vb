@@ -16,6 +16,7 @@ Friend Class Ui
     Public Folder As String
     Public File As String
     Private ReadOnly answered As New HashSet(Of Form)
+    Private ReadOnly started As New List(Of frmFenroRo)
     Private WithEvents ticker As New Timer With {.Interval = 50, .Enabled = True}
 
     Public Shared ReadOnly Dir As String = Application.StartupPath
@@ -32,7 +33,9 @@ Friend Class Ui
 
     ''' <summary>The running frmFenroRo, shown as the program shows its main form.</summary>
     Public Function Start() As frmFenroRo
+        WaitForWorkers()
         Dim main As New frmFenroRo
+        started.Add(main)
         main.Show()
         Pump(300)
         Return main
@@ -44,6 +47,14 @@ Friend Class Ui
             Return If(IO.File.Exists(log), IO.File.ReadAllText(log), "")
         End Get
     End Property
+
+    ''' <summary>
+    ''' A closed window's schedule worker ends at its next check, up to a minute after a backup, and
+    ''' logs as it ends: that line must not land in the next window's log.
+    ''' </summary>
+    Private Sub WaitForWorkers()
+        WaitFor(Function() started.All(Function(m) Not m.BackgroundWorker1.IsBusy AndAlso Not m.BackgroundWorker2.IsBusy), 70)
+    End Sub
 
     ''' <summary>Pumps messages until the condition holds or the time runs out.</summary>
     Public Shared Function WaitFor(ByVal condition As Func(Of Boolean), ByVal seconds As Integer) As Boolean
@@ -116,7 +127,7 @@ Friend Class Ui
         For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
             open.Dispose()
         Next
-        Pump(100)
+        WaitForWorkers()
         ticker.Dispose()
     End Sub
 End Class
