@@ -14,12 +14,17 @@ Module modFenroRo
 
     Public dbSrc As String = "provider=sqloledb;server=updateserver.example;database=backupinfo;uid=updater;pwd=YOUR_PASSWORD;"
 
+    ''업데이트 서버 접속
+    Private Function dbSqlConnection() As OleDbConnection
+        dbSqlConnection = New OleDbConnection
+        dbSqlConnection.ConnectionString = dbSrc
+        dbSqlConnection.Open()
+    End Function
+
     ''첫 행의 첫 필드 값, 행이 없거나 서버에 접속할 수 없으면 ""
     Public Function gSqlAFieldValue(ByVal query As String) As String
         Try
-            Dim dbConnSQL As New OleDbConnection
-            dbConnSQL.ConnectionString = dbSrc
-            dbConnSQL.Open()
+            Dim dbConnSQL As OleDbConnection = dbSqlConnection()
             Dim ds As New DataSet
             Dim dsAdapter As New OleDbDataAdapter(query, dbConnSQL)
             dsAdapter.Fill(ds, "aFieldValue")
@@ -36,9 +41,7 @@ Module modFenroRo
     ''업데이트 서버에 저장
     Public Sub gSubSaveAction(ByVal query As String, ByVal msg As String)
         Try
-            Dim dbConnSQL As New OleDbConnection
-            dbConnSQL.ConnectionString = dbSrc
-            dbConnSQL.Open()
+            Dim dbConnSQL As OleDbConnection = dbSqlConnection()
             Dim cmd As New OleDbCommand(query, dbConnSQL)
             cmd.ExecuteNonQuery()
             dbConnSQL.Close()
