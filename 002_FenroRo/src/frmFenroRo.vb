@@ -13,6 +13,7 @@ Public Class frmFenroRo
     ''' btnBackupStop and FormClosing clear it. radioInit and btnBackupPlan set it again.
     ''' </summary>
     Dim setTimer As Boolean = True
+    Dim logLock As New Object ' mkLog's turn on the log file
 
     Private Sub backup_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
@@ -1274,13 +1275,16 @@ Public Class frmFenroRo
             IO.Directory.CreateDirectory(Application.StartupPath & "/logs")
         End If
 
-        If Not IO.File.Exists(log) Then
-            Dim sw As IO.StreamWriter = IO.File.CreateText(log)
-            sw.WriteLine(logStr) : sw.Flush() : sw.Close()
-        Else
-            Dim sw As IO.StreamWriter = IO.File.AppendText(log)
-            sw.WriteLine(logStr) : sw.Flush() : sw.Close()
-        End If
+        ' The schedule worker logs from its own thread too, so two writes to the file take turns.
+        SyncLock logLock
+            If Not IO.File.Exists(log) Then
+                Dim sw As IO.StreamWriter = IO.File.CreateText(log)
+                sw.WriteLine(logStr) : sw.Flush() : sw.Close()
+            Else
+                Dim sw As IO.StreamWriter = IO.File.AppendText(log)
+                sw.WriteLine(logStr) : sw.Flush() : sw.Close()
+            End If
+        End SyncLock
     End Sub
 
 #End Region
