@@ -16,6 +16,7 @@ Friend Class Ui
     Public Folder As String
     Public File As String
     Private ReadOnly answered As New HashSet(Of Form)
+    Private ReadOnly shownAt As New Dictionary(Of Form, Date)
     Private ReadOnly started As New List(Of frmFenroRo)
     Private WithEvents ticker As New Timer With {.Interval = 50, .Enabled = True}
 
@@ -100,6 +101,11 @@ Friend Class Ui
                     dialog.DialogResult = DialogResult.OK
                 End If
             ElseIf dialog.GetType().Name = "DialogForm" Then
+                ' Mono's dialog loads the folder on worker threads that end the process if it closes
+                ' first: answer it, as a person would, once it has been visible for a second.
+                If Not shownAt.ContainsKey(dialog) Then shownAt(dialog) = Now
+                If Now < shownAt(dialog).AddSeconds(1) Then Continue For
+                shownAt.Remove(dialog)
                 ' A common dialog shows its one form again each time: answer it again once it hides.
                 answered.Add(dialog)
                 AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then answered.Remove(dialog)
