@@ -53,4 +53,12 @@ Friend Module Setup
         End Using
         Return rows
     End Function
+
+    ''' <summary>Runs xdotool on the display, for a program run as its own process, and gives what it prints.</summary>
+    Public Function Xdotool(ByVal args As String) As String
+        Using tool As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            If Not tool.WaitForExit(30000) Then tool.Kill()
+            Return tool.StandardOutput.ReadToEnd().Trim()
+        End Using
+    End Function
 End Module

@@ -57,13 +57,6 @@ Public Class UpdaterTests
         probe.Stop()
     End Function
 
-    Private Shared Function Xdotool(ByVal args As String) As String
-        Using tool As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            If Not tool.WaitForExit(30000) Then tool.Kill()
-            Return tool.StandardOutput.ReadToEnd().Trim()
-        End Using
-    End Function
-
     ''' <summary>The id of a process whose command line runs the given file, or 0.</summary>
     Private Shared Function ProcessRunning(ByVal file As String) As Integer
         For Each proc As String In Directory.GetDirectories("/proc")

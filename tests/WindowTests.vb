@@ -41,6 +41,27 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub ExitWhileAContinuousScheduleWaitsEndsTheProgramAtOnce()
+        Using ui As New Ui
+            WriteConf({NewSource(10)}, NewFolder(), 1)
+            File.WriteAllText(Ui.Conf, File.ReadAllText(Ui.Conf).Replace("<SetTime1>17:00<", "<SetTime1>23:59<"))
+            ' The program as its own process, so that its own start code ends it.
+            Dim program As Process = Process.Start(New ProcessStartInfo("mono", "FenroRo.exe") With {.WorkingDirectory = Ui.Dir, .UseShellExecute = False})
+            Try
+                Assert.True(Ui.WaitFor(Function() Ui.TodayLog.Contains("예약 백업(지속)이 설정되었습니다."), 30))
+                ' Mono puts a window's UTF-8 name into WM_NAME, where xdotool reads it as Latin-1.
+                Dim exitButton As String = Text.Encoding.GetEncoding("iso-8859-1").GetString(Text.Encoding.UTF8.GetBytes("종료"))
+                Xdotool("search --sync --name ""^" & exitButton & "$"" mousemove --window %1 5 5 click 1")
+                Xdotool("search --sync --name ""^Yes$"" mousemove --window %1 5 5 click 1")
+                Assert.True(program.WaitForExit(10000))
+            Finally
+                If Not program.HasExited Then program.Kill()
+            End Try
+            Assert.EndsWith("<<< 시스템 종료 <<<", Ui.TodayLog.TrimEnd())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OpeningTheBackupFolderWithoutOneSaysSo()
         Using ui As New Ui
             Dim main As frmFenroRo = ui.Start()
