@@ -30,6 +30,29 @@ Public Class UpdateServerTests
     End Sub
 
     <Fact>
+    Public Sub YesStartsTheUpdaterAndFenroRoEndsCleanly()
+        Using ui As New Ui
+            MakeServer(Ui.Dir, "('9.9.9', 'msg', 'http://127.0.0.1:1/FenroRo.exe', 'Y', '2026-01-01')")
+            WriteConf({NewSource(10)}, NewFolder(), 2)
+            ' A system tray on the display (Xvfb has none), as the tray icon's end depends on it.
+            Dim tray As Process = Process.Start(New ProcessStartInfo("trayer") With {.UseShellExecute = False})
+            Dim program As Process = Nothing
+            Try
+                Xdotool("search --sync --name ""^panel$""")
+                program = Process.Start(New ProcessStartInfo("mono", "FenroRo.exe") With {.WorkingDirectory = Ui.Dir, .UseShellExecute = False})
+                Xdotool("search --sync --name ""^Yes$"" mousemove --window %1 5 5 click 1")
+                Assert.NotEqual("", Xdotool("search --sync --name ""^Ver 9.9.9$"""))
+                Process.GetProcessById(ProcessRunning(IO.Path.Combine(Ui.Dir, "updateFenroRo.exe"))).Kill()
+                Assert.True(program.WaitForExit(10000))
+                Assert.Equal(0, program.ExitCode)
+            Finally
+                If program IsNot Nothing AndAlso Not program.HasExited Then program.Kill()
+                tray.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NoQuestionForTheSameVersionAnEmptyTableOrNoServer()
         For Each rows As String() In {New String() {"('" & gVerNo & "', 'msg', 'x', 'Y', '2026-01-01')"}, New String() {}, Nothing}
             Using ui As New Ui

@@ -56,18 +56,4 @@ Public Class UpdaterTests
         FreePort = CType(probe.LocalEndpoint, IPEndPoint).Port
         probe.Stop()
     End Function
-
-    ''' <summary>The id of a process whose command line runs the given file, or 0.</summary>
-    Private Shared Function ProcessRunning(ByVal file As String) As Integer
-        For Each proc As String In Directory.GetDirectories("/proc")
-            Dim id As Integer
-            If Integer.TryParse(Path.GetFileName(proc), id) Then
-                Try
-                    If IO.File.ReadAllText(Path.Combine(proc, "cmdline")).Split(ChrW(0)).Contains(file) Then Return id
-                Catch ex As IOException
-                End Try
-            End If
-        Next
-        Return 0
-    End Function
 End Class

@@ -55,6 +55,7 @@ Public Class frmFenroRo
                 Else
                     Shell(Application.StartupPath() & "/updateFenroRo.exe", AppWinStyle.NormalFocus, False, -1)
                 End If
+                NotifyIcon.Visible = False
                 Dispose()
             End If
         End If
@@ -298,6 +299,7 @@ Public Class frmFenroRo
     '완전종료
     Private Sub 종료ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 종료ToolStripMenuItem.Click
         '환경설정 저장
+        NotifyIcon.Visible = False
         Call mkConfig() : Dispose()
     End Sub
 
