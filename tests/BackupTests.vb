@@ -58,7 +58,10 @@ Public Class BackupTests
             main.btnBackupNow.PerformClick()
             Assert.Equal({"먼저 소스 폴더와 백업 폴더를 설정해 주세요.", "소스 폴더가 지정된 곳이 없습니다.", "백업 폴더를 찾을 수 없습니다."}, ui.Messages)
             Assert.False(main.BackgroundWorker1.IsBusy)
-            main.txtTarget.Text = "" ' the retention at exit reads the backup folder
+            ' The retention at exit reads the backup folder, which is not there.
+            ui.Replies.Enqueue(DialogResult.Yes)
+            main.btnExit.PerformClick()
+            Assert.True(main.IsDisposed)
         End Using
     End Sub
 

@@ -71,6 +71,24 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
+    Public Sub ContinuousBackupThatRunsPastItsNextMinuteRunsAgainAtOnce()
+        Using ui As New Ui
+            ' A 7-Zip whose first archive takes a minute: with the pause after it, the next planned
+            ' minute has gone by when the worker looks at the clock again.
+            Dim work As String = NewFolder(), runs As String = Path.Combine(NewFolder(), "runs")
+            File.WriteAllText(Path.Combine(work, "7z"), "#!/bin/sh" & vbLf & "echo run >> " & runs & vbLf & "[ -s " & runs & ".1 ] || { echo 1 > " & runs & ".1; sleep 60; }" & vbLf)
+            Process.Start("chmod", "+x " & Path.Combine(work, "7z")).WaitForExit()
+            WriteConf({NewSource(10)}, NewFolder(), 1, Path.Combine(work, "7z"))
+            File.WriteAllText(Ui.Conf, File.ReadAllText(Ui.Conf).Replace("<Interval>30<", "<Interval>1<").Replace("<SetTime1>17:00<", "<SetTime1>" & Now.AddMinutes(6).ToString("HH:mm") & "<"))
+            Dim main As frmFenroRo = ui.Start()
+            Assert.True(ui.WaitFor(Function() File.Exists(runs) AndAlso File.ReadAllLines(runs).Length = 2, 200))
+            ' Stopped while the window is open, so that the worker ends at its next check.
+            main.btnBackupStop.PerformClick()
+            Assert.True(ui.WaitFor(Function() Not main.BackgroundWorker2.IsBusy, 70))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StopEndsTheScheduleAndRunning7z()
         Using ui As New Ui
             WriteConf({NewSource(10)}, NewFolder(), 2, "/usr/bin/7z")

@@ -5,22 +5,43 @@ Imports Xunit
 ''' <summary>Retention, the settings file and start with Windows (jobs 13 to 15).</summary>
 Public Class SettingsTests
     <Fact>
-    Public Sub RetentionDeletesBackupsAndLogsOlderThanTheirDays()
+    Public Sub RetentionDeletesOnlyBackupsAndLogsOlderThanTheirDaysWhateverTheDateFormat()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            For Each format As String In {culture.Name, "en-US"}
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(format)
+                Using ui As New Ui
+                    Dim target As String = NewFolder()
+                    Dim old As String = Today.AddDays(-8).ToString("yyMMdd") & "-1200", kept As String = Today.AddDays(-6).ToString("yyMMdd") & "-1200"
+                    ' Not a backup: a folder of the user's own whose name starts with an earlier date.
+                    Dim other As String = "2019 사진"
+                    For Each folder As String In {old, kept, other}
+                        Directory.CreateDirectory(Path.Combine(target, folder))
+                    Next
+                    File.WriteAllText(Path.Combine(target, old & ".7z"), "")
+                    Dim oldLog As String = Path.Combine(Ui.Logs, "Log_" & Today.AddDays(-31).ToString("yyyyMMdd") & ".log")
+                    Dim keptLog As String = Path.Combine(Ui.Logs, "Log_" & Today.AddDays(-29).ToString("yyyyMMdd") & ".log")
+                    File.WriteAllText(oldLog, "")
+                    File.WriteAllText(keptLog, "")
+                    WriteConf({NewSource(10)}, target, 2)
+                    ui.Start()
+                    Assert.Equal({other, kept}, Directory.GetFileSystemEntries(target).Select(Function(e) Path.GetFileName(e)).OrderBy(Function(e) e, StringComparer.Ordinal))
+                    Assert.False(File.Exists(oldLog))
+                    Assert.True(File.Exists(keptLog))
+                End Using
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartWithoutALogsFolderPrunesAndLogs()
         Using ui As New Ui
-            Dim target As String = NewFolder()
-            Dim old As String = Today.AddDays(-8).ToString("yyMMdd") & "-1200", kept As String = Today.AddDays(-6).ToString("yyMMdd") & "-1200"
-            Directory.CreateDirectory(Path.Combine(target, old))
-            Directory.CreateDirectory(Path.Combine(target, kept))
-            File.WriteAllText(Path.Combine(target, old & ".7z"), "")
-            Dim oldLog As String = Path.Combine(Ui.Logs, "Log_" & Today.AddDays(-31).ToString("yyyyMMdd") & ".log")
-            Dim keptLog As String = Path.Combine(Ui.Logs, "Log_" & Today.AddDays(-29).ToString("yyyyMMdd") & ".log")
-            File.WriteAllText(oldLog, "")
-            File.WriteAllText(keptLog, "")
-            WriteConf({NewSource(10)}, target, 2)
+            Directory.Delete(Ui.Logs)
+            WriteConf({NewSource(10)}, NewFolder(), 2)
             ui.Start()
-            Assert.Equal({kept}, Directory.GetFileSystemEntries(target).Select(Function(e) Path.GetFileName(e)))
-            Assert.False(File.Exists(oldLog))
-            Assert.True(File.Exists(keptLog))
+            Assert.Contains(">>> 시스템 시작 >>>", Ui.TodayLog)
         End Using
     End Sub
 

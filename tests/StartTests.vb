@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Xml.Linq
 Imports Xunit
 
 ''' <summary>Job 1, the start, and the version and log windows it opens (jobs 21, 22).</summary>
@@ -27,6 +28,29 @@ Public Class StartTests
             Assert.True(main.radio3.Checked)
             Assert.True(main.chk2.Checked)
             Assert.Contains(">>> 시스템 시작 >>>", Ui.TodayLog)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StartKeepsEverySourceWhenOneIsGoneOrASettingIsAbsent()
+        Using ui As New Ui
+            Dim src1 As String = NewSource(1024), gone As String = Path.Combine(NewFolder(), "gone"), src2 As String = NewSource(2048)
+            WriteConf({src1, gone, src2}, NewFolder(), 2)
+            Dim main As frmFenroRo = ui.Start()
+            Assert.Equal({src1 & " 1KB", gone & " 0KB", src2 & " 2KB"}, main.ListSrc.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & i.SubItems(1).Text))
+            ui.Replies.Enqueue(DialogResult.Yes)
+            main.btnExit.PerformClick()
+            Assert.Equal({src1, gone, src2}, XDocument.Load(Ui.Conf).Descendants("src").Select(Function(s) s.Value))
+        End Using
+        Using ui As New Ui
+            Dim src1 As String = NewSource(1024), src2 As String = NewSource(2048)
+            WriteConf({src1, src2}, NewFolder(), 3)
+            Dim conf As XDocument = XDocument.Load(Ui.Conf)
+            conf.Descendants("RadioCheck").Remove()
+            conf.Save(Ui.Conf)
+            Dim main As frmFenroRo = ui.Start()
+            Assert.Equal({src1, src2}, main.ListSrc.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.True(main.radio2.Checked)
         End Using
     End Sub
 

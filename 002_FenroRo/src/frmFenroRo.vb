@@ -57,6 +57,7 @@ Public Class frmFenroRo
                 End If
                 NotifyIcon.Visible = False
                 Dispose()
+                Exit Sub
             End If
         End If
 
@@ -84,44 +85,44 @@ Public Class frmFenroRo
                 Dim radioCheck = From t In doc.Descendants("RadioCheck") Select t.Value
 
                 '환경설정 세팅
-                txtTarget.Text = target.First
-                ' First throws when an element is missing from the file. The empty Catch then
-                ' leaves the remaining controls at their designer defaults.
-                txtInterval.Text = interval.First
-                tpSetTime1.Text = setTime1.First
-                tpSetTime2.Text = setTime2.First
-                tpSetTime3.Text = setTime3.First
-                If day1.First = "True" Then
+                ' An element missing from the file leaves its control as it is (a box keeps its
+                ' designer default) and the rest of the file, the sources too, is still read.
+                txtTarget.Text = If(target.FirstOrDefault, txtTarget.Text)
+                txtInterval.Text = If(interval.FirstOrDefault, txtInterval.Text)
+                tpSetTime1.Text = If(setTime1.FirstOrDefault, tpSetTime1.Text)
+                tpSetTime2.Text = If(setTime2.FirstOrDefault, tpSetTime2.Text)
+                tpSetTime3.Text = If(setTime3.FirstOrDefault, tpSetTime3.Text)
+                If day1.FirstOrDefault = "True" Then
                     chk1.Checked = True
                 End If
-                If day2.First = "True" Then
+                If day2.FirstOrDefault = "True" Then
                     chk2.Checked = True
                 End If
-                If day3.First = "True" Then
+                If day3.FirstOrDefault = "True" Then
                     chk3.Checked = True
                 End If
-                If day4.First = "True" Then
+                If day4.FirstOrDefault = "True" Then
                     chk4.Checked = True
                 End If
-                If day5.First = "True" Then
+                If day5.FirstOrDefault = "True" Then
                     chk5.Checked = True
                 End If
-                If day6.First = "True" Then
+                If day6.FirstOrDefault = "True" Then
                     chk6.Checked = True
                 End If
-                If day7.First = "True" Then
+                If day7.FirstOrDefault = "True" Then
                     chk7.Checked = True
                 End If
-                If radioCheck.First = "1" Then
+                If radioCheck.FirstOrDefault = "1" Then
                     radio1.Checked = True
-                ElseIf radioCheck.First = "2" Then
+                ElseIf radioCheck.FirstOrDefault = "2" Then
                     radio2.Checked = True
-                ElseIf radioCheck.First = "3" Then
+                ElseIf radioCheck.FirstOrDefault = "3" Then
                     radio3.Checked = True
                 End If
-                txtTerms.Text = terms.First
-                txt7Z.Text = z7.First
-                If winStart.First = "True" Then
+                txtTerms.Text = If(terms.FirstOrDefault, txtTerms.Text)
+                txt7Z.Text = If(z7.FirstOrDefault, txt7Z.Text)
+                If winStart.FirstOrDefault = "True" Then
                     chkStartup.Checked = True
                 End If
 
@@ -136,24 +137,23 @@ Public Class frmFenroRo
 
 
                 'ListSrc
-                Dim doc2 = XmlReader.Create(Application.StartupPath & "/Backup.conf.xml")
-                Do While doc2.Read()
-                    If doc2.NodeType = XmlNodeType.Element AndAlso doc2.Name = "src" Then
-                        Dim vDir As String
-                        Dim vDirSize As Double
-                        vDir = doc2.ReadElementString
-                        ' Sizes are measured from disk on every load. A source folder that no
-                        ' longer exists throws here, and the outer Catch then abandons the
-                        ' remaining sources.
-                        vDirSize = Me.DirectorySize(New DirectoryInfo(vDir), True)
-                        vDirSize = vDirSize / 1024
-                        Call addListSrc(vDir, Format(vDirSize, "##,##0") & "KB")
-                    Else
-                        doc2.Read()
-                    End If
-                Loop
-                Call getTotalSize()
-                doc2.Close()
+                Using doc2 = XmlReader.Create(Application.StartupPath & "/Backup.conf.xml")
+                    Do While doc2.Read()
+                        If doc2.NodeType = XmlNodeType.Element AndAlso doc2.Name = "src" Then
+                            Dim vDir As String
+                            Dim vDirSize As Double
+                            vDir = doc2.ReadElementString
+                            ' Sizes are measured from disk on every load. A source folder that no
+                            ' longer exists stays in the list at 0KB, so the next save keeps it.
+                            vDirSize = If(IO.Directory.Exists(vDir), Me.DirectorySize(New DirectoryInfo(vDir), True), 0)
+                            vDirSize = vDirSize / 1024
+                            Call addListSrc(vDir, Format(vDirSize, "##,##0") & "KB")
+                        Else
+                            doc2.Read()
+                        End If
+                    Loop
+                    Call getTotalSize()
+                End Using
 
                 ' A config file without a RadioCheck value falls back to the daily schedule.
                 If radio1.Checked = False And radio2.Checked = False And radio3.Checked = False Then
@@ -528,8 +528,13 @@ Public Class frmFenroRo
 
         Dim reg As RegistryKey
         ' Writes the machine-wide Run key under HKLM, so the value applies to every user of the
-        ' machine.
-        reg = Registry.LocalMachine.OpenSubKey("Software\Microsoft\windows\CurrentVersion\Run", True)
+        ' machine. A user without the rights to write it is told why, and the box goes back.
+        Try
+            reg = Registry.LocalMachine.OpenSubKey("Software\Microsoft\windows\CurrentVersion\Run", True)
+        Catch ex As Exception
+            MsgBox(ex.Message) : chkStartup.Checked = Not chkStartup.Checked
+            Exit Sub
+        End Try
 
         If chkStartup.Checked Then
             If reg.GetValue(ApplicationName) = Nothing Then
@@ -685,7 +690,8 @@ Public Class frmFenroRo
                 Dim backupTime As Date
                 ' The first continuous backup falls one interval after the worker enters this
                 ' branch. With Interval 30 and a start at 14:10, planTime is "14:40". It is
-                ' compared with the clock once a second.
+                ' compared with the clock once a second; a planned time that went by during a
+                ' backup and its pause runs at the next check.
                 backupTime = DateAdd(Microsoft.VisualBasic.DateInterval.Minute, CInt(txtInterval.Text), Now)
 
                 Dim planTime As String = backupTime.ToString("HH:mm")
@@ -704,7 +710,7 @@ Public Class frmFenroRo
                     curDt = Now.ToString("yyMMdd-HHmm")
 
                     Try
-                        If planTime = Now.ToString("HH:mm") Then
+                        If planTime = Now.ToString("HH:mm") OrElse backupTime < Now Then
                             Call mkLog("[BGW2] - (예약백업실행-지속)  수행 시작")
                             backupTime = DateAdd(Microsoft.VisualBasic.DateInterval.Minute, CInt(txtInterval.Text), Now)
 
@@ -1078,7 +1084,7 @@ Public Class frmFenroRo
         Dim delF2 As IO.DirectoryInfo, subDirs1 As IO.DirectoryInfo(), delF3 As IO.FileInfo()
         Dim log As IO.DirectoryInfo, logFiles As IO.FileInfo(), logDelDate As String
 
-        If txtTarget.Text <> "" And txtTerms.Text <> "" Then
+        If txtTarget.Text <> "" And txtTerms.Text <> "" And IO.Directory.Exists(txtTarget.Text) Then
             delF2 = New IO.DirectoryInfo(txtTarget.Text)
             subDirs1 = delF2.GetDirectories
             delF3 = delF2.GetFiles
@@ -1087,30 +1093,30 @@ Public Class frmFenroRo
             ' This is the folder deletion cutoff: today minus the retention days. With Terms 7,
             ' anything stamped earlier than seven days ago is removed. CInt throws if txtTerms
             ' does not hold a whole number.
-            targetDelDate = DateAdd("d", val, Date.Today)   '폴더 삭제시점=현재일-보관기간
-            ' Expects the date to convert to text as yyyy-MM-dd. Taking characters from position 3
-            ' after removing the dashes then gives yyMMdd, the same shape as the first six
-            ' characters of curDt.
+            targetDelDate = DateAdd("d", val, Date.Today).ToString("yyyy-MM-dd")   '폴더 삭제시점=현재일-보관기간
+            ' The date is written as yyyy-MM-dd whatever the system's date format. Taking
+            ' characters from position 3 after removing the dashes then gives yyMMdd, the same
+            ' shape as the first six characters of curDt.
             targetDelDate = Mid(targetDelDate.Replace("-", ""), 3, 8)
             For Each delDir In subDirs1
                 ' Compares the first six characters of each name as text against the yyMMdd
                 ' cutoff. A backup folder or archive named yyMMdd-HHmm from before the cutoff
-                ' sorts lower and is deleted. Any other entry in the backup folder is also deleted
-                ' if its first six characters compare lower.
-                If Mid(delDir.Name, 1, 6) < targetDelDate Then
+                ' sorts lower and is deleted. Other entries in the backup folder are the user's
+                ' and stay.
+                If Mid(delDir.Name, 1, 6) < targetDelDate And delDir.Name Like "######-####" Then
                     Directory.Delete(txtTarget.Text & "/" & delDir.Name, True)
                 End If
             Next
             For Each delFile In delF3
-                If Mid(delFile.Name, 1, 6) < targetDelDate Then
+                If Mid(delFile.Name, 1, 6) < targetDelDate And delFile.Name Like "######-####.7z" Then
                     File.Delete(txtTarget.Text & "/" & delFile.Name)
                 End If
             Next delFile
         End If
 
         log = New IO.DirectoryInfo(Application.StartupPath & "/logs")
-        logFiles = log.GetFiles
-        logDelDate = DateAdd("d", -30, Date.Today)
+        logFiles = If(log.Exists, log.GetFiles, New IO.FileInfo() {}) ' no folder until mkLog's first line
+        logDelDate = DateAdd("d", -30, Date.Today).ToString("yyyy-MM-dd")
         logDelDate = Mid(logDelDate.Replace("-", ""), 1, 8)
         For Each delLogFile In logFiles
             ' Log files are named Log_yyyyMMdd.log by mkLog, so characters 5 to 12 are the
