@@ -26,10 +26,12 @@ Public Class update
             txtResult.Text += "이전 버전 파일 백업 ...... [OK]" + vbCrLf
             System.Threading.Thread.Sleep(1000)
         Catch ex As Exception
-            addLog("이전 버전 파일이 이미 존재하여 삭제후 이전 버전 파일 백업 ... [OK]", 1000)
             If My.Computer.FileSystem.FileExists(Application.StartupPath + "\FenroRo_old.exe") Then
+                addLog("이전 버전 파일이 이미 존재하여 삭제후 이전 버전 파일 백업 ... [OK]", 1000)
                 My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\FenroRo_old.exe")
                 My.Computer.FileSystem.RenameFile(Application.StartupPath + "\FenroRo.exe", "FenroRo_old.exe")
+            Else
+                addLog("이전 버전 파일 백업 ...... [FAIL] " + ex.Message, 1000)
             End If
         End Try
 
@@ -42,6 +44,7 @@ Public Class update
             MsgBox("업데이트가 완료 되었습니다")
             ProgressBar.Value = 0
         Catch ex As Exception
+            MsgBox("업데이트에 실패 하였습니다" + vbCrLf + ex.Message)
         End Try
         MyBase.Dispose()
     End Sub
@@ -57,9 +60,12 @@ Public Class update
         dbSqlConnection()
         Dim ds As New DataSet
         Dim dsAdapter As New OleDbDataAdapter(query, dbConnSQL)
-        dsAdapter.Fill(ds, "aFieldValue")
-        dbConnSQL.Close()
-        Dim res As String = ds.Tables("aFieldValue").Rows(0)(0)
+        Try
+            dsAdapter.Fill(ds, "aFieldValue")
+        Finally
+            dbConnSQL.Close()
+        End Try
+        Dim res As String = ds.Tables("aFieldValue").Rows(0)(0).ToString()
         Return res
     End Function
 
