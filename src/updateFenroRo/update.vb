@@ -4,21 +4,21 @@ Public Class update
     Public dbConnSQL As New OleDbConnection
     Public dbSrc As String
 
-    Private Sub updateInventory()
+    Private Sub runUpdate()
         ProgressBar.Value = 5
 
-        Dim url As System.Net.WebClient = New System.Net.WebClient()
-        Dim latestVersion As String = ""
+        Dim client As System.Net.WebClient = New System.Net.WebClient()
+        Dim query As String = ""
         Dim fileLink As String = ""
 
         addLog("업데이트를 시작합니다......", 1000)
         addLog("업데이트 서버에 접속 ...... [OK]", 1000)
 
-        latestVersion = "SELECT TOP 1 fileLink FROM FenroRoInfo WHERE flag='Y' ORDER BY addDt DESC"
-        fileLink = sqlAFieldValue(latestVersion)
+        query = "SELECT TOP 1 fileLink FROM FenroRoInfo WHERE flag='Y' ORDER BY addDt DESC"
+        fileLink = sqlAFieldValue(query)
         addLog("업데이트 파일 검색 ...... [OK]", 1000)
 
-        url.DownloadFile(fileLink, Application.StartupPath + "\FenroRo_new.exe")
+        client.DownloadFile(fileLink, Application.StartupPath + "\FenroRo_new.exe")
         addLog("업데이트 파일 다운로드 ...... [OK]", 1000)
 
         Try
@@ -65,8 +65,7 @@ Public Class update
         Finally
             dbConnSQL.Close()
         End Try
-        Dim res As String = ds.Tables("aFieldValue").Rows(0)(0).ToString()
-        Return res
+        Return ds.Tables("aFieldValue").Rows(0)(0).ToString()
     End Function
 
     Private Sub dbSqlConnection()
@@ -76,7 +75,7 @@ Public Class update
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        updateInventory()
+        runUpdate()
     End Sub
 
     Private Sub update_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
@@ -108,11 +107,10 @@ Public Class update
 
         StatusStrip1.Refresh()
 
-        Dim msg As String = vbCrLf + updateMsg + vbCrLf
-        txtUpdateMsg.Text = msg
+        txtUpdateMsg.Text = vbCrLf + updateMsg + vbCrLf
         txtUpdateMsg.Refresh()
 
         System.Threading.Thread.Sleep(1000)
-        updateInventory()
+        runUpdate()
     End Sub
 End Class
