@@ -18,7 +18,6 @@ Public Class frmFenroRo
     Private Sub backup_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         '환경변수 설정
-        Dim latestVer As String
         Dim qry As String
         ''--------------------환경설정
         Call listInit() 'ListSrc 설정
@@ -29,13 +28,12 @@ Public Class frmFenroRo
         '최신버전 가져옴
         qry = "SELECT TOP 1 latestVersion FROM FenroRoInfo WHERE flag='Y' ORDER BY addDt DESC"
         gLatestVer = gSqlAFieldValue(qry)
-        latestVer = gLatestVer
 
         ' Any difference from gVerNo triggers the prompt, not only a higher version. An empty
         ' result skips it.
-        If latestVer <> "" And latestVer <> gVerNo Then
+        If gLatestVer <> "" And gLatestVer <> gVerNo Then
             Dim rtn As Integer
-            rtn = MessageBox.Show("FenroRo 최신 버전(ver. " & latestVer & ")을 설치하시겠습니까?", "FenroRo", MessageBoxButtons.YesNo)
+            rtn = MessageBox.Show("FenroRo 최신 버전(ver. " & gLatestVer & ")을 설치하시겠습니까?", "FenroRo", MessageBoxButtons.YesNo)
             If rtn = DialogResult.No Then
                 ' No goes on with the start: the settings are loaded and the schedule runs.
             ElseIf rtn = DialogResult.Yes Then
@@ -925,8 +923,7 @@ Public Class frmFenroRo
                 ' Relies on the "n,nnnKB" text written by addListSrc callers. An item that fails
                 ' to parse shows a message and adds nothing to the total.
                 fldSize = ListSrc.Items(i).SubItems(1).Text.Replace("KB", "")
-                fldSize = CStr(CDbl(fldSize.Replace(",", "")))
-                folderSize = folderSize + CDbl(fldSize)
+                folderSize = folderSize + CDbl(fldSize.Replace(",", ""))
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
@@ -1081,13 +1078,13 @@ Public Class frmFenroRo
     ''오래된 백업파일 삭제
     Private Sub subBackupDel()
         Dim val As Integer, targetDelDate As String
-        Dim delF2 As IO.DirectoryInfo, subDirs1 As IO.DirectoryInfo(), delF3 As IO.FileInfo()
+        Dim backupDir As IO.DirectoryInfo, backupDirs As IO.DirectoryInfo(), backupFiles As IO.FileInfo()
         Dim log As IO.DirectoryInfo, logFiles As IO.FileInfo(), logDelDate As String
 
         If txtTarget.Text <> "" And txtTerms.Text <> "" And IO.Directory.Exists(txtTarget.Text) Then
-            delF2 = New IO.DirectoryInfo(txtTarget.Text)
-            subDirs1 = delF2.GetDirectories
-            delF3 = delF2.GetFiles
+            backupDir = New IO.DirectoryInfo(txtTarget.Text)
+            backupDirs = backupDir.GetDirectories
+            backupFiles = backupDir.GetFiles
 
             val = -1 * CInt(txtTerms.Text)
             ' This is the folder deletion cutoff: today minus the retention days. With Terms 7,
@@ -1098,7 +1095,7 @@ Public Class frmFenroRo
             ' characters from position 3 after removing the dashes then gives yyMMdd, the same
             ' shape as the first six characters of curDt.
             targetDelDate = Mid(targetDelDate.Replace("-", ""), 3, 8)
-            For Each delDir In subDirs1
+            For Each delDir In backupDirs
                 ' Compares the first six characters of each name as text against the yyMMdd
                 ' cutoff. A backup folder or archive named yyMMdd-HHmm from before the cutoff
                 ' sorts lower and is deleted. Other entries in the backup folder are the user's
@@ -1107,7 +1104,7 @@ Public Class frmFenroRo
                     Directory.Delete(txtTarget.Text & "/" & delDir.Name, True)
                 End If
             Next
-            For Each delFile In delF3
+            For Each delFile In backupFiles
                 If Mid(delFile.Name, 1, 6) < targetDelDate And delFile.Name Like "######-####.7z" Then
                     File.Delete(txtTarget.Text & "/" & delFile.Name)
                 End If
@@ -1159,10 +1156,8 @@ Public Class frmFenroRo
     ''' the same name.
     ''' </summary>
     Private Function getRootFolder(ByVal dir As String) As String
-        Dim vDir As String = dir
-        Dim tmp As String() = vDir.Split("\")
-        Dim idx As Integer = tmp.Count - 1
-        getRootFolder = tmp(idx)
+        Dim tmp As String() = dir.Split("\")
+        getRootFolder = tmp(tmp.Count - 1)
     End Function
 
     '\7z.exe 체크
@@ -1252,8 +1247,6 @@ Public Class frmFenroRo
 
     Public Sub create_shortcut()
         Dim vShell, vShortcut, vDesktop
-
-        vShell = CreateObject("WScript.Shell")
 
         vShell = CreateObject("WScript.Shell")    ' 개체 생성
 
