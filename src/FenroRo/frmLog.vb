@@ -36,7 +36,6 @@ Public Class frmLog
             Dim sr As System.IO.StreamReader
             sr = New System.IO.StreamReader(Application.StartupPath + "/logs/" + logs)
             While sr.Peek <> -1
-                Dim item As New ListViewItem
                 listDetail.Items.Add(sr.ReadLine())
             End While
             sr.Close()
@@ -59,9 +58,6 @@ Public Class frmLog
     Private Sub logListup()
 
         listLogs.Items.Clear()
-
-        Dim di As New System.IO.DirectoryInfo(Application.StartupPath + "/logs/")
-        Dim diar1 As System.IO.FileInfo() = di.GetFiles()
 
         Dim fileArray As String() = Directory.GetFiles(Application.StartupPath + "/logs/")
         ' No sort is done here; the list is only the reverse of the order Directory.GetFiles
