@@ -54,10 +54,14 @@ Friend Module Setup
         Return rows
     End Function
 
-    ''' <summary>Runs xdotool on the display, for a program run as its own process, and gives what it prints.</summary>
+    ''' <summary>
+    ''' Runs xdotool on the display, for a program run as its own process, and gives what it prints. A
+    ''' search that a window closing under it ends (BadWindow) runs again.
+    ''' </summary>
     Public Function Xdotool(ByVal args As String) As String
-        Using tool As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Using tool As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
             If Not tool.WaitForExit(30000) Then tool.Kill()
+            If tool.StandardError.ReadToEnd().Contains("BadWindow") Then Return Xdotool(args)
             Return tool.StandardOutput.ReadToEnd().Trim()
         End Using
     End Function
